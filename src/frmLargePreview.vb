@@ -18,8 +18,8 @@ Public Class frmLargePreview
     End Sub
 
     Private Sub mnuitmSetAsWallpaper_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuitmSetAsWallpaper.Click
-        ' Always applies the "Streched" style, spelled exactly as it is passed here.
-        OBJfrmMain.SetWallpaper(sFilepath, sFilename, "Streched")
+        ' Always applies the "Stretched" style.
+        OBJfrmMain.SetWallpaper(sFilepath, sFilename, "Stretched")
     End Sub
 
     Private Sub mnuitmAlwaysOnTop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuitmAlwaysOnTop.Click

@@ -209,8 +209,9 @@ Partial Public Class frmMain
                     iSelectWallpaperIndex = 0
                 Next
             Else
-                ' Without Repeat, only the toolbar button is released here.
+                ' Without Repeat, auto switch stops here.
                 tlbbtnAutoswitch.Pushed = False
+                StopAutoSwitch()
                 Exit Sub
             End If
         End If
@@ -290,10 +291,10 @@ Partial Public Class frmMain
 
             fso = CreateObject("Scripting.FileSystemObject")
             fil1 = fso.GetFile(sItemFilename)
-            iLastSlash = InStrRev(sItemFilename, "\")
+            iLastSlash = InStrRev(sItemFilename, IO.Path.DirectorySeparatorChar)
 
             nNewItem.Text = Mid(sItemFilename, iLastSlash + 1)
-            ' The folder keeps its trailing backslash, so folder & name rebuilds the full path.
+            ' The folder keeps its trailing separator, so folder & name rebuilds the full path.
             ' SetWallpaper and ListViewThumbnails rely on this.
             nNewItem.SubItems.Add(Mid(sItemFilename, 1, iLastSlash))
             ' The size is in units of 1000 bytes. For example, 250000 bytes gives "250Kb".

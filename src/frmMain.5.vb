@@ -24,7 +24,8 @@ Partial Public Class frmMain
 
             lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Reading wallpapers resolution...")
 
-            For Each iLVItem In lstFiles.Items
+            ' The rows are read from a copy, since a row whose file is gone is removed on the way.
+            For Each iLVItem In New ArrayList(lstFiles.Items)
                 ' The columns used here are folder (1), used flag (3), resolution (4) and style
                 ' (5), as read by the preview and style handlers.
                 If iLVItem.SubItems(4).Text = "Unknown" Then
@@ -77,7 +78,7 @@ Partial Public Class frmMain
         lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Wallpapers style changed.")
     End Sub
 
-    Private Sub conmnuitmRenameFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conmnuitmRenameFile.Click
+    Private Sub conmnuitmRenameFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conmnuitmRenameFile.Click, mnuitmRenameFile.Click
         ' Open replace file dialog
         Dim sNewFileName As String
         Dim iTempItemIndex As Integer
@@ -210,22 +211,7 @@ Partial Public Class frmMain
 
             lstSystemLog.Items.Add(Now.ToLongTimeString() & " - " & iCurrentFile & " wallpapers added to list")
 
-            ' if there is at least 1 wallpaper in the list, enable all the buttons and menus
-            If lstFiles.Items.Count >= 1 Then
-                btnSaveAs.Enabled = True
-                btnRemoveItemFromList.Enabled = True
-                btnSaveWallpapersList.Enabled = True
-                tlbbtnAutoswitch.Enabled = True
-                btnNewList.Enabled = True
-                conmnuitmAutoswitch.Enabled = True
-                bThumbNeedRefresh = True
-
-                ' Any running reader is stopped and a new one is started, so the newly added
-                ' "Unknown" rows get read.
-                If T1.IsAlive Then T1.Abort()
-                T1 = New System.Threading.Thread(AddressOf ReadImageRes)
-                T1.Start()
-            End If
+            EnableListCommands()
 
         Catch ex As Exception
             lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Uable to add file/s to list - " & ex.Message & vbCrLf & ex.StackTrace)
@@ -318,19 +304,7 @@ Partial Public Class frmMain
         ' The count logged is the progress maximum set by CountAllFolders.
         lstSystemLog.Items.Add(Now.ToLongTimeString() & " - " & prgbarMain.Maximum & " wallpapers added to list")
 
-        ' if there is at least 1 wallpaper in the list, enable all the buttons and menus
-        If lstFiles.Items.Count >= 1 Then
-            btnSaveAs.Enabled = True
-            btnRemoveItemFromList.Enabled = True
-            btnSaveWallpapersList.Enabled = True
-            tlbbtnAutoswitch.Enabled = True
-            btnNewList.Enabled = True
-            conmnuitmAutoswitch.Enabled = True
-            bThumbNeedRefresh = True
-            If T1.IsAlive Then T1.Abort()
-            T1 = New System.Threading.Thread(AddressOf ReadImageRes)
-            T1.Start()
-        End If
+        EnableListCommands()
     End Sub
 
     Private Sub conmnuitmAddFolderToList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conmnuitmAddFolderToList.Click
@@ -349,12 +323,12 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub btnAddFileToList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddFileToList.Click
+    Private Sub btnAddFileToList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddFileToList.Click, mnuAddFiles.Click
         ' The add menu opens 8 pixels in from the button's top-left corner.
         conmnuAddItemToList.Show(btnAddFileToList, New Point(8, 8))
     End Sub
 
-    Private Sub btnRemoveItemFromList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemoveItemFromList.Click
+    Private Sub btnRemoveItemFromList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemoveItemFromList.Click, mnuRemoveFile.Click
         If lstFiles.SelectedItems.Count <= 0 Then Exit Sub
         If MsgBox("Are you sure you want to delete " & lstFiles.SelectedItems.Count & " wallpapers from the list ?", MsgBoxStyle.YesNo, "Delete wallpapers from list") = MsgBoxResult.No Then Exit Sub
         ' The focused row's index is kept so that a neighbouring row can be selected after
@@ -400,7 +374,7 @@ Partial Public Class frmMain
         panWallpapersCount.Text = lstFiles.Items.Count
     End Sub
 
-    Private Sub btnNewList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNewList.Click
+    Private Sub btnNewList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNewList.Click, mnuNewList.Click
         ' Ask user for confirmation
         If tlbbtnAutoswitch.Pushed Then
             If MsgBox("This will stop Auto Switch mode, Continue ?", MsgBoxStyle.YesNo, "New List") = MsgBoxResult.No Then Exit Sub
@@ -457,7 +431,7 @@ Partial Public Class frmMain
         conmnuitmShowLargePreview_Click(sender, e)
     End Sub
 
-    Private Sub conmnuitmShowLargePreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conmnuitmShowLargePreview.Click
+    Private Sub conmnuitmShowLargePreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conmnuitmShowLargePreview.Click, lstFiles.DoubleClick
         If lstFiles.SelectedItems.Count > 0 Then ShowLargePreview(lstFiles.SelectedItems.Item(0))
     End Sub
 
@@ -469,7 +443,7 @@ Partial Public Class frmMain
             If System.IO.File.Exists(itmItem.SubItems(1).Text + itmItem.Text) Then
                 Dim iamgeTemp As Image
                 ' The index of the shown wallpaper is remembered on the form.
-                iSelectWallpaperIndex = itmItem.Index
+                iLargePreviewIndex = itmItem.Index
                 iamgeTemp = Image.FromFile(itmItem.SubItems(1).Text + itmItem.Text)
                 If OBJfrmLargePreview Is Nothing Then
                     OBJfrmLargePreview = New frmLargePreview
@@ -549,5 +523,156 @@ Partial Public Class frmMain
         Catch ex As Exception
             lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Uable to update preview image - " & ex.Message)
         End Try
+    End Sub
+    Private Sub EnableListCommands()
+        ' if there is at least 1 wallpaper in the list, enable all the buttons and menus
+        If lstFiles.Items.Count >= 1 Then
+            btnSaveAs.Enabled = True
+            btnRemoveItemFromList.Enabled = True
+            btnSaveWallpapersList.Enabled = True
+            tlbbtnAutoswitch.Enabled = True
+            btnNewList.Enabled = True
+            conmnuitmAutoswitch.Enabled = True
+            bThumbNeedRefresh = True
+
+            ' Any running reader is stopped and a new one is started, so the newly added
+            ' "Unknown" rows get read.
+            If T1.IsAlive Then T1.Abort()
+            T1 = New System.Threading.Thread(AddressOf ReadImageRes)
+            T1.Start()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Writes one line per row, the columns joined by "|": name, folder, size, used flag and
+    ''' style. The resolution is not written; OpenWallpapersList reads it again. Unless bSilent,
+    ''' a dialog asks for the file, and cancelling it saves nothing.
+    ''' </summary>
+    Public Sub SaveWallpapersList(ByVal sFilename As String, ByVal bSilent As Boolean)
+        Try
+            If bSilent = False Then
+                Dim sfdMain As New SaveFileDialog
+                sfdMain.Filter = "Wallpapers List (*.wpl)|*.wpl"
+                sfdMain.Title = "Save the wallpapers list as..."
+                If sfdMain.ShowDialog() <> DialogResult.OK Then Exit Sub
+                sFilename = sfdMain.FileName
+            End If
+            Dim sw As New StreamWriter(sFilename)
+            For Each iLVItem As ListViewItem In lstFiles.Items
+                sw.WriteLine(iLVItem.Text & "|" & iLVItem.SubItems(1).Text & "|" & iLVItem.SubItems(2).Text & "|" & iLVItem.SubItems(3).Text & "|" & iLVItem.SubItems(5).Text)
+            Next iLVItem
+            sw.Close()
+            lblListFileName.Text = sFilename
+            lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Wallpapers list saved to " & sFilename)
+        Catch ex As Exception
+            lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Uable to save wallpapers list - " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the list with the rows of a file written by SaveWallpapersList. Their resolution
+    ''' is "Unknown" until T1 reads it again, and rows whose file is gone are dropped there.
+    ''' </summary>
+    Public Sub OpenWallpapersList(ByVal sFilename As String)
+        Try
+            Dim sr As New StreamReader(sFilename)
+            Dim sLine As String = sr.ReadLine()
+            lstFiles.Items.Clear()
+            imglstThumbnails.Images.Clear()
+            mnuWallpapers.MenuItems.Clear()
+            Do While Not sLine Is Nothing
+                ' Columns: name, folder, size, used flag and style.
+                Dim sColumns() As String = sLine.Split("|"c)
+                Dim nNewItem As New ListViewItem(sColumns(0))
+                nNewItem.SubItems.Add(sColumns(1))
+                nNewItem.SubItems.Add(sColumns(2))
+                nNewItem.SubItems.Add(sColumns(3))
+                nNewItem.SubItems.Add("Unknown")
+                nNewItem.SubItems.Add(sColumns(4))
+                lstFiles.Items.Add(nNewItem)
+                mnuWallpapers.MenuItems.Add(sColumns(0), AddressOf Me.mnuWallpaperClick)
+                sLine = sr.ReadLine()
+            Loop
+            sr.Close()
+
+            mnuWallpapers.Visible = lstFiles.Items.Count > 0
+            mnusp3.Visible = mnuWallpapers.Visible
+            lblListFileName.Text = sFilename
+            panWallpapersCount.Text = lstFiles.Items.Count
+            lstSystemLog.Items.Add(Now.ToLongTimeString() & " - " & lstFiles.Items.Count & " wallpapers loaded from " & sFilename)
+            EnableListCommands()
+        Catch ex As Exception
+            lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Uable to open wallpapers list - " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub mnuOpenList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuOpenList.Click
+        Dim ofdMain As New OpenFileDialog
+        ofdMain.Filter = "Wallpapers List (*.wpl)|*.wpl"
+        ofdMain.Title = "Select the wallpapers list to open."
+        If ofdMain.ShowDialog() = DialogResult.OK Then OpenWallpapersList(ofdMain.FileName)
+    End Sub
+
+    Private Sub mnuSaveList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSaveList.Click
+        ' A list that has a file is saved to it silently; "New List" asks for one.
+        SaveWallpapersList(lblListFileName.Text, lblListFileName.Text <> "New List")
+    End Sub
+
+    ''' <summary>
+    ''' Click of the tray's Wallpapers entries: the row with the entry's caption is set as
+    ''' wallpaper.
+    ''' </summary>
+    Private Sub mnuWallpaperClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        For Each iLVItem As ListViewItem In lstFiles.Items
+            If iLVItem.Text = sender.Text Then
+                SetWallpaper(iLVItem.SubItems(1).Text, iLVItem.Text, iLVItem.SubItems(5).Text)
+                Exit For
+            End If
+        Next iLVItem
+    End Sub
+
+    Private Sub mnuitmUsedYes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuitmUsedYes.Click
+        MarkSelectedUsed("Yes")
+    End Sub
+
+    Private Sub mnuitmUsedNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuitmUsedNo.Click
+        MarkSelectedUsed("No")
+    End Sub
+
+    ''' <summary>
+    ''' sUsed is "Yes" or "No", the values of the used column that AutoSwitchWallpaper reads.
+    ''' </summary>
+    Private Sub MarkSelectedUsed(ByVal sUsed As String)
+        If lstFiles.SelectedItems.Count <= 0 Then Exit Sub
+        For Each iItem As ListViewItem In lstFiles.SelectedItems
+            iItem.SubItems(3).Text = sUsed
+        Next iItem
+        lblImageUsed.Text = sUsed
+        lstSystemLog.Items.Add(Now.ToLongTimeString() & " - " & lstFiles.SelectedItems.Count & " wallpapers marked as used: " & sUsed)
+    End Sub
+
+    Private Sub mnuitmListViewDetails_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuitmListViewDetails.Click
+        SetListView(View.Details)
+        lstSystemLog.Items.Add(Now.ToLongTimeString() & " - View Style Switched to Details")
+    End Sub
+
+    Private Sub mnuitmListViewThumbnails_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuitmListViewThumbnails.Click
+        SetListView(View.LargeIcon)
+        ' A Thread starts only once, so the thumbnails are built on a new T2.
+        If T2.IsAlive Then T2.Abort()
+        T2 = New System.Threading.Thread(AddressOf ListViewThumbnails)
+        T2.Start()
+    End Sub
+
+    ''' <summary>
+    ''' The check marks of the Wallpapers List > View menu and of the context View menu follow the
+    ''' list's view.
+    ''' </summary>
+    Private Sub SetListView(ByVal nView As View)
+        lstFiles.View = nView
+        mnuitmListViewDetails.Checked = (nView = View.Details)
+        conmnuitmDetails.Checked = mnuitmListViewDetails.Checked
+        mnuitmListViewThumbnails.Checked = (nView = View.LargeIcon)
+        conmnuitmThumb.Checked = mnuitmListViewThumbnails.Checked
     End Sub
 End Class

@@ -4,8 +4,6 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region " Variables Statement "
-    'Used to Set Wallpaper
-    Private Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Int32, ByVal uParam As Int32, ByRef lpvParam As String, ByVal fuWinIni As Int32) As Int32
     ''' <summary>
     ''' Action code 20 tells SystemParametersInfo to set the desktop wallpaper from the path passed
     ''' in lpvParam.

@@ -1,0 +1,26 @@
+' Stand-in for the Windows Script Host shortcut objects (IWshRuntimeLibrary) that
+' createStartupShortcut uses. Save writes the shortcut's fields as text to its path; it fails
+' where the folder does not exist.
+Namespace IWshRuntimeLibrary
+    Public Class WshShellClass
+        Public Function CreateShortcut(ByVal PathLink As String) As IWshShortcut
+            Return New IWshShortcut(PathLink)
+        End Function
+    End Class
+
+    Public Class IWshShortcut
+        Public TargetPath, Arguments, Description, WorkingDirectory, IconLocation As String
+        Public WindowStyle As Integer
+        Private ReadOnly _PathLink As String
+
+        Public Sub New(ByVal PathLink As String)
+            _PathLink = PathLink
+        End Sub
+
+        Public Sub Save()
+            System.IO.File.WriteAllLines(_PathLink, New String() { _
+                "TargetPath=" & TargetPath, "Arguments=" & Arguments, "WindowStyle=" & WindowStyle, _
+                "Description=" & Description, "WorkingDirectory=" & WorkingDirectory, "IconLocation=" & IconLocation})
+        End Sub
+    End Class
+End Namespace
