@@ -31,6 +31,26 @@ Public Class ListTests
         Assert.Equal(New String() {"one.jpg", "two.bmp"}, OBJfrmMain.mnuWallpapers.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text).ToArray())
         Assert.Equal("2", OBJfrmMain.panWallpapersCount.Text)
         Assert.Equal(Folder & "saved.wpl", OBJfrmMain.lblListFileName.Text)
+
+        ' Save writes a list that has a file to it without asking.
+        OBJfrmMain.lstFiles.Items(0).SubItems(3).Text = "Yes"
+        OBJfrmMain.mnuSaveList.PerformClick()
+        Assert.StartsWith("one.jpg|" & Folder & "|" & Row(0)(2) & "|Yes|Default", IO.File.ReadAllText(Folder & "saved.wpl"))
+    End Sub
+
+    <Fact>
+    Public Sub FolderAndItsSubfoldersAreAdded()
+        NewList()
+        IO.Directory.CreateDirectory(Folder & "tree" & IO.Path.DirectorySeparatorChar & "sub")
+        Picture("tree" & IO.Path.DirectorySeparatorChar & "top.jpg")
+        Picture("tree" & IO.Path.DirectorySeparatorChar & "sub" & IO.Path.DirectorySeparatorChar & "deep.bmp")
+        IO.File.WriteAllText(Folder & "tree" & IO.Path.DirectorySeparatorChar & "notes.txt", "not a picture")
+        OBJfrmMain.prgbarMain.Maximum = 0
+        Run("CountAllFolders", Folder & "tree")
+        Run("openAllFolders", Folder & "tree")
+        Assert.Equal(2, OBJfrmMain.prgbarMain.Maximum)
+        Assert.Equal(New String() {"deep.bmp", "top.jpg"}, {Row(0)(0), Row(1)(0)})
+        Assert.Equal(Folder & "tree" & IO.Path.DirectorySeparatorChar & "sub" & IO.Path.DirectorySeparatorChar, Row(0)(1))
     End Sub
 
     <Fact>
@@ -57,6 +77,10 @@ Public Class ListTests
         WaitForThread("T2")
         Assert.Equal(2, OBJfrmMain.imglstThumbnails.Images.Count)
         Assert.Equal(1, OBJfrmMain.lstFiles.Items(1).ImageIndex)
+        OBJfrmMain.lblThumbSize.Text = "60"
+        Run("btnApplyThumbSize_Click", Nothing, EventArgs.Empty)
+        WaitForThread("T2")
+        Assert.Equal(New Size(60, 40), OBJfrmMain.imglstThumbnails.ImageSize)
 
         OBJfrmMain.conmnuitmDetails.PerformClick()
         Assert.Equal(View.Details, OBJfrmMain.lstFiles.View)

@@ -51,6 +51,7 @@ Public Class WallpaperTests
         Assert.StartsWith("a.jpg - ", preview.lblFileDescription.Text)
 
         OBJfrmMain.cmbWallpaperStyle.Text = "Centered"
+        Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True).SetValue("WallpaperStyle", "0")
         preview.mnuitmSetAsWallpaper.PerformClick()
         Assert.Equal("a", OBJfrmMain.panCurrentWallpaper.Text)
         Assert.Equal("2", DesktopKey("WallpaperStyle"))

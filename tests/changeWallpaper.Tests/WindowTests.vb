@@ -65,4 +65,64 @@ Public Class WindowTests
         Run("mnuEdit_Popup", Nothing, EventArgs.Empty)
         Assert.False(OBJfrmMain.mnuitmRenameFile.Enabled)
     End Sub
+
+    <Fact>
+    Public Sub ToolbarSwitchesBetweenTheTwoPanels()
+        OBJfrmMain.tlbbtnSettings.Pushed = True
+        Run("tlbMain_ButtonClick", OBJfrmMain.tlbMain, New ToolBarButtonClickEventArgs(OBJfrmMain.tlbbtnSettings))
+        Assert.True(OBJfrmMain.grpSettings.Visible)
+        Assert.False(OBJfrmMain.grpFilesList.Visible Or OBJfrmMain.tlbbtnWallpapersList.Pushed)
+
+        ' The pushed button stays pushed when clicked again.
+        OBJfrmMain.tlbbtnSettings.Pushed = False
+        Run("tlbMain_ButtonClick", OBJfrmMain.tlbMain, New ToolBarButtonClickEventArgs(OBJfrmMain.tlbbtnSettings))
+        Assert.True(OBJfrmMain.tlbbtnSettings.Pushed And OBJfrmMain.grpSettings.Visible)
+
+        OBJfrmMain.tlbbtnWallpapersList.Pushed = True
+        Run("tlbMain_ButtonClick", OBJfrmMain.tlbMain, New ToolBarButtonClickEventArgs(OBJfrmMain.tlbbtnWallpapersList))
+        Assert.True(OBJfrmMain.grpFilesList.Visible)
+        Assert.False(OBJfrmMain.grpSettings.Visible Or OBJfrmMain.tlbbtnSettings.Pushed)
+    End Sub
+
+    <Fact>
+    Public Sub StartupShortcutIsMadeAndRemoved()
+        ' Mono has no Start Menu folder, so the program's path starts at the root.
+        Dim sStartup As String = "/Programs/Startup"
+        Dim bMade As Boolean = Not IO.Directory.Exists(sStartup)
+        IO.Directory.CreateDirectory(sStartup)
+        Try
+            OBJfrmMain.chkWindowsStartSwitch.Enabled = False
+            OBJfrmMain.chkLunchMiniMode.Checked = True
+            Dim sShortcut() As String = IO.File.ReadAllLines(sStartup & "/Wallpaper Manager.lnk")
+            Assert.Contains("TargetPath=" & Application.ExecutablePath, sShortcut)
+            Assert.Contains("Arguments=mini", sShortcut)
+            Assert.True(OBJfrmMain.chkWindowsStartSwitch.Enabled)
+
+            OBJfrmMain.chkLunchMiniMode.Checked = False
+            Assert.False(IO.File.Exists(sStartup & "/Wallpaper Manager.lnk"))
+            Assert.False(OBJfrmMain.chkWindowsStartSwitch.Enabled)
+        Finally
+            If bMade Then IO.Directory.Delete("/Programs", True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LogTooltipShowsTheLineUnderTheMouse()
+        OBJfrmMain.lstSystemLog.Items.Clear()
+        OBJfrmMain.lstSystemLog.Items.Add("a first line")
+        OBJfrmMain.lstSystemLog.Items.Add("b second line")
+        Run("lstSystemLog_MouseMove", Nothing, New MouseEventArgs(MouseButtons.None, 0, 5, 14, 0))
+        Assert.Equal("b second line", OBJfrmMain.ToolTipLog.GetToolTip(OBJfrmMain.lstSystemLog))
+        Run("lstSystemLog_MouseMove", Nothing, New MouseEventArgs(MouseButtons.None, 0, 5, 40, 0))
+        Assert.Equal("b second line", OBJfrmMain.ToolTipLog.GetToolTip(OBJfrmMain.lstSystemLog))
+    End Sub
+
+    <Fact>
+    Public Sub EscStopsTheRunningTasks()
+        NewList("a.jpg")
+        OBJfrmMain.prgbarMain.Value = 1
+        OBJfrmMain.btnStopAllThreads.PerformClick()
+        Assert.Equal(0, OBJfrmMain.prgbarMain.Value)
+        Assert.Contains(OBJfrmMain.lstSystemLog.Items.Cast(Of String), Function(sLine) sLine.EndsWith(" - All running tasks terminated by user !"))
+    End Sub
 End Class
