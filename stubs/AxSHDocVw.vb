@@ -15,6 +15,7 @@ Namespace AxSHDocVw
             sPage = System.Text.RegularExpressions.Regex.Replace(sPage, "<(head|script|style)[^>]*>.*?</\1>", "", System.Text.RegularExpressions.RegexOptions.Singleline Or System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             sPage = System.Text.RegularExpressions.Regex.Replace(sPage, "<[^>]*>", "")
             Me.Text = System.Net.WebUtility.HtmlDecode(sPage).Replace(vbLf, vbCrLf)
+            Me.Select(0, 0)
         End Sub
     End Class
 End Namespace
