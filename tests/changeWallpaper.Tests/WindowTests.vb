@@ -53,16 +53,22 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub EditMenuFollowsTheSelection()
+    Public Sub MenusFollowTheSelectionAndTheListButtons()
+        OBJfrmMain.btnNewList.Enabled = False
+        OBJfrmMain.tlbbtnAutoswitch.Enabled = False
+        Run("conmnuMain_Popup", Nothing, EventArgs.Empty)
+        Assert.False(OBJfrmMain.mnuNewList.Enabled Or OBJfrmMain.conmnuitmAutoswitch.Enabled)
         NewList("a.jpg", "b.jpg")
+        Run("conmnuMain_Popup", Nothing, EventArgs.Empty)
+        Assert.True(OBJfrmMain.mnuNewList.Enabled And OBJfrmMain.mnuSaveList.Enabled And OBJfrmMain.conmnuitmAutoswitch.Enabled)
+
         OBJfrmMain.lstFiles.SelectedItems.Clear()
         Run("mnuEdit_Popup", Nothing, EventArgs.Empty)
         Assert.False(OBJfrmMain.mnuRemoveFile.Enabled Or OBJfrmMain.mnuSetAsWallpaper.Enabled Or OBJfrmMain.mnuitmUsed.Enabled Or OBJfrmMain.mnuitmRenameFile.Enabled)
+        ' A shortcut of the Edit menu works once a row is selected, without opening the menu.
         SelectOnly(0)
-        Run("mnuEdit_Popup", Nothing, EventArgs.Empty)
         Assert.True(OBJfrmMain.mnuRemoveFile.Enabled And OBJfrmMain.mnuitmShowLargePreview.Enabled And OBJfrmMain.mnuitmRenameFile.Enabled)
         OBJfrmMain.lstFiles.Items(1).Selected = True
-        Run("mnuEdit_Popup", Nothing, EventArgs.Empty)
         Assert.False(OBJfrmMain.mnuitmRenameFile.Enabled)
     End Sub
 
