@@ -8,7 +8,6 @@ Public Class frmHelp
     ''' Clearing the main form's reference makes the next Help click create a new window.
     ''' </summary>
     Private Sub frmHelp_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        tmrMovingText.Enabled = False
         Me.Dispose(True)
         OBJfrmMain.OBJfrmHelp = Nothing
     End Sub
