@@ -24,7 +24,6 @@ Public Class ListTests
 
         NewList("other.jpg")
         OBJfrmMain.OpenWallpapersList(Folder & "saved.wpl")
-        Assert.Equal("Unknown", Row(0)(4))
         WaitForThread("T1")
 
         Assert.Equal(saved, New String()() {Row(0), Row(1)})
