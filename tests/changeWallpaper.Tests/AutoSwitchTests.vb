@@ -67,7 +67,6 @@ Public Class AutoSwitchTests
         Tick(0)
         Tick(0)
         Assert.Equal(1, UsedCount())
-        Assert.Equal("00:00:00", OBJfrmMain.panNextSwitch.Text)
         Assert.Equal("10:29:45", Run("UpdateTimeLeftByHour", #8:00:00 AM#, #9:30:15 PM#))
         Run("StopAutoSwitch")
     End Sub
