@@ -806,7 +806,6 @@ Partial Public Class frmMain
         'cmbWallpaperStyle
         '
         Me.cmbWallpaperStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(177, Byte))
-        Me.cmbWallpaperStyle.ItemHeight = 13
         Me.cmbWallpaperStyle.Items.AddRange(New Object() {"Centered", "Tiled", "Stretched"})
         Me.cmbWallpaperStyle.Location = New System.Drawing.Point(24, 328)
         Me.cmbWallpaperStyle.Name = "cmbWallpaperStyle"

@@ -92,6 +92,7 @@ Partial Public Class frmMain
         Me.Height = 468
         lblListFileName.Text = "New List"
         trkbarThumbSize.Value = 92
+        lblThumbSize.Text = CStr(trkbarThumbSize.Value)
         lstSystemLog.Items.Add(Now.ToLongTimeString & " - " & "No config file found, setting default settings...")
     End Sub
     ''' <summary>
@@ -133,6 +134,8 @@ Partial Public Class frmMain
         If rdbtnSwitchByTimer.Checked = True Then
             If iTimer <= 0 Then
                 AutoSwitchWallpaper()
+                ' Without Repeat the switch may have stopped auto switch, which empties Next Switch.
+                If tmrSwitchWallpaper.Enabled = False Then Exit Sub
                 ' iTimer is reset to minutes * 60 and then lowered in this same tick. For example,
                 ' 60 minutes gives 3600, and 3599 is shown.
                 iTimer = txtTimeBetweenSwitchs.Text * 60
@@ -148,6 +151,7 @@ Partial Public Class frmMain
                 If bSwitchByTimeSwitched = False Then
                     AutoSwitchWallpaper()
                     bSwitchByTimeSwitched = True
+                    If tmrSwitchWallpaper.Enabled = False Then Exit Sub
                 End If
             Else
                 bSwitchByTimeSwitched = False

@@ -46,6 +46,7 @@ Partial Public Class frmMain
                 System.Threading.Thread.Sleep(0)
             Next iLVItem
 
+            panWallpapersCount.Text = lstFiles.Items.Count
             ' This is logged only when at least one row was dropped; zero counts as False.
             If iDeletedFilesCount Then lstSystemLog.Items.Add(Now.ToLongTimeString() & " - " & iDeletedFilesCount & " files not found and removed from list.")
 
@@ -303,6 +304,7 @@ Partial Public Class frmMain
 
         ' The count logged is the progress maximum set by CountAllFolders.
         lstSystemLog.Items.Add(Now.ToLongTimeString() & " - " & prgbarMain.Maximum & " wallpapers added to list")
+        panWallpapersCount.Text = lstFiles.Items.Count
 
         EnableListCommands()
     End Sub
@@ -352,10 +354,10 @@ Partial Public Class frmMain
             lviItem.Remove()
         Next lviItem
         If lstFiles.Items.Count > 0 Then
-            ' This selects the row above the one that had focus, or the first row when focus was
-            ' at the top.
+            ' This selects the row above the one that had focus, or the last row when fewer are
+            ' left, or the first row when focus was at the top.
             If iTempIndex <> 0 Then
-                lstFiles.Items(iTempIndex - 1).Selected = True
+                lstFiles.Items(Math.Min(iTempIndex, lstFiles.Items.Count) - 1).Selected = True
             Else
                 lstFiles.Items(0).Selected = True
             End If

@@ -15,6 +15,8 @@ Friend Module mBrain
     ''' argument ends Main without showing a window.
     ''' </summary>
     Sub Main(ByVal CmdArgs() As String)
+        ' Seeds Rnd once, so random auto switch takes another order at each start.
+        Randomize()
 
         If CmdArgs.Length <= 0 Then
             ' Nothing recieved

@@ -40,6 +40,7 @@ Public Class AutoSwitchTests
         Assert.False(OBJfrmMain.tlbbtnAutoswitch.Pushed)
         Assert.True(OBJfrmMain.txtTimeBetweenSwitchs.Enabled)
         Assert.Equal("b", OBJfrmMain.panCurrentWallpaper.Text)
+        Assert.Equal("", OBJfrmMain.panNextSwitch.Text)
     End Sub
 
     <Fact>
@@ -69,6 +70,16 @@ Public Class AutoSwitchTests
         Assert.Equal(1, UsedCount())
         Assert.Equal("10:29:45", Run("UpdateTimeLeftByHour", #8:00:00 AM#, #9:30:15 PM#))
         Run("StopAutoSwitch")
+    End Sub
+
+    <Fact>
+    Public Sub HourClickOnTheButtonMonoHasCheckedSwitchesTheMode()
+        Run("StopAutoSwitch")
+        OBJfrmMain.rdbtnSwitchByTimer.Checked = True
+        OBJfrmMain.rdbtnSwitchByHour.Checked = True
+        Run("rdbtnSwitchByHour_Click", OBJfrmMain.rdbtnSwitchByHour, EventArgs.Empty)
+        Assert.False(OBJfrmMain.rdbtnSwitchByTimer.Checked Or OBJfrmMain.txtTimeBetweenSwitchs.Enabled)
+        Assert.True(OBJfrmMain.datepickerByHour.Enabled)
     End Sub
 
     <Fact>

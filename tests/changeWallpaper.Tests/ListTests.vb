@@ -101,9 +101,11 @@ Public Class ListTests
         NewList("a.jpg", "b.jpg", "c.jpg")
         IO.File.Delete(Folder & "b.jpg")
         Picture("c.jpg", 64, 48)
+        OBJfrmMain.panWallpapersCount.Text = "3"
         OBJfrmMain.mnuitmRefreshList.PerformClick()
         WaitForThread("T1")
         Assert.Equal(2, OBJfrmMain.lstFiles.Items.Count)
+        Assert.Equal("2", OBJfrmMain.panWallpapersCount.Text)
         Assert.Equal("c.jpg", Row(1)(0))
         Assert.Equal("64x48", Row(1)(4))
     End Sub

@@ -121,6 +121,13 @@ Public Class WindowTests
         Assert.Equal("b second line", OBJfrmMain.ToolTipLog.GetToolTip(OBJfrmMain.lstSystemLog))
         Run("lstSystemLog_MouseMove", Nothing, New MouseEventArgs(MouseButtons.None, 0, 5, 40, 0))
         Assert.Equal("b second line", OBJfrmMain.ToolTipLog.GetToolTip(OBJfrmMain.lstSystemLog))
+        ' Once scrolled, rows count from the first shown line.
+        For i As Integer = 1 To 100
+            OBJfrmMain.lstSystemLog.Items.Add("line " & i.ToString("000"))
+        Next
+        OBJfrmMain.lstSystemLog.TopIndex = 20
+        Run("lstSystemLog_MouseMove", Nothing, New MouseEventArgs(MouseButtons.None, 0, 5, 14, 0))
+        Assert.Equal("line 020", OBJfrmMain.ToolTipLog.GetToolTip(OBJfrmMain.lstSystemLog))
     End Sub
 
     <Fact>
