@@ -35,7 +35,9 @@ Partial Public Class frmMain
 
                     iLVItem.SubItems(4).Text = ImageFileResolution(sTempFullFileName)
                     If System.IO.File.Exists(sTempFullFileName) = False Then
-                        iLVItem.Remove()
+                        ' The row goes on the UI thread, which may be painting the list; before the
+                        ' window is made, nothing paints it and the row goes at once.
+                        If lstFiles.InvokeRequired Then lstFiles.Invoke(New MethodInvoker(AddressOf iLVItem.Remove)) Else iLVItem.Remove()
                         iDeletedFilesCount += 1
                     End If
                 End If
@@ -660,6 +662,9 @@ Partial Public Class frmMain
 
     Private Sub mnuitmListViewThumbnails_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuitmListViewThumbnails.Click
         SetListView(View.LargeIcon)
+        ' Mono's ImageList builds its store when its Handle is first read. Reading it here, on the
+        ' UI thread, keeps that rebuild from running while T2 adds the thumbnails.
+        Dim hThumbnails As IntPtr = imglstThumbnails.Handle
         ' A Thread starts only once, so the thumbnails are built on a new T2.
         If T2.IsAlive Then T2.Abort()
         T2 = New System.Threading.Thread(AddressOf ListViewThumbnails)
