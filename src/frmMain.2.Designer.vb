@@ -763,6 +763,7 @@ Partial Public Class frmMain
         'icontfMain
         '
         Me.icontfMain.ContextMenu = Me.conmnuMain
+        Me.icontfMain.Icon = CType(resources.GetObject("icontfMain.Icon"), System.Drawing.Icon)
         Me.icontfMain.Text = "NotifyIcon1"
         Me.icontfMain.Visible = True
         '

@@ -9,4 +9,9 @@ if [ ! -f "$exe" ] || [ -n "$(find src stubs -type f -newer "$exe" -not -path '*
     dotnet build src -nologo -v quiet
 fi
 mkdir -p "$HOME/.mono/registry/CurrentUser/control panel/desktop"
-MONO_IOMAP=all exec mono "$exe" "$@"
+# Mono names every other Mono process after the runtime's file ("mono-sgen"), so the program's
+# single-copy check (OnHandleCreated) finds a running copy only when that file bears the
+# program's name: a copy of the runtime beside the exe runs it.
+runtime=src/bin/Debug/net48/changeWallpaper
+[ -f "$runtime" ] || cp "$(readlink -f "$(command -v mono)")" "$runtime"
+MONO_IOMAP=all exec "$runtime" "$exe" "$@"

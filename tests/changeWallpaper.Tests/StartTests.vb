@@ -7,8 +7,8 @@ Public Class StartTests
     Private Shared Function CopyProgram() As String
         Dim sDir As String = Folder & "program-" & Guid.NewGuid().ToString("N")
         Directory.CreateDirectory(sDir)
-        For Each sFile As String In {"changeWallpaper.exe", "libuser32.so"}
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, sFile), Path.Combine(sDir, sFile))
+        For Each sFile As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
+            File.Copy(sFile, Path.Combine(sDir, Path.GetFileName(sFile)))
         Next
         Return sDir
     End Function

@@ -92,10 +92,10 @@ Public Class WindowTests
 
     <Fact>
     Public Sub StartupShortcutIsMadeAndRemoved()
-        ' Mono has no Start Menu folder, so the program's path starts at the root.
+        ' Mono has no Start Menu folder, so the program's path starts at the root; the stand-in
+        ' makes the folder.
         Dim sStartup As String = "/Programs/Startup"
         Dim bMade As Boolean = Not IO.Directory.Exists(sStartup)
-        IO.Directory.CreateDirectory(sStartup)
         Try
             OBJfrmMain.chkWindowsStartSwitch.Enabled = False
             OBJfrmMain.chkLunchMiniMode.Checked = True
