@@ -70,7 +70,8 @@ Partial Public Class frmMain
             sWeMes &= "is already running."
             ' The box is shown before the program stops, so the user learns why no window appears.
             MessageBox.Show(sWeMes, "Copy Running", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ' As in SaveAllAndStopThreads, the tray icon goes first; under Mono it fails the exit.
+            ' As in SaveAllAndStopThreads, the tray icon goes first; under Mono its finalizer
+            ' otherwise fails the exit.
             icontfMain.Visible = False
             End
         End If

@@ -79,7 +79,11 @@ Public Class AutoSwitchTests
         OBJfrmMain.rdbtnSwitchByHour.Checked = True
         Run("rdbtnSwitchByHour_Click", OBJfrmMain.rdbtnSwitchByHour, EventArgs.Empty)
         Assert.False(OBJfrmMain.rdbtnSwitchByTimer.Checked Or OBJfrmMain.txtTimeBetweenSwitchs.Enabled)
-        Assert.True(OBJfrmMain.datepickerByHour.Enabled)
+
+        OBJfrmMain.rdbtnSwitchByTimer.Checked = True
+        Run("rdbtnSwitchByTimer_Click", OBJfrmMain.rdbtnSwitchByTimer, EventArgs.Empty)
+        Assert.False(OBJfrmMain.rdbtnSwitchByHour.Checked Or OBJfrmMain.datepickerByHour.Enabled)
+        Assert.True(OBJfrmMain.txtTimeBetweenSwitchs.Enabled)
     End Sub
 
     <Fact>
