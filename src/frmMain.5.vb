@@ -241,7 +241,10 @@ Partial Public Class frmMain
 
         'Count files in current folder
         For Each file In dirDirectory.GetFiles()
-            If LCase(file.Extension) = ".jpg" Or LCase(file.Extension) = ".bmp" Then prgbarMain.Maximum += 1
+            If LCase(file.Extension) = ".jpg" Or LCase(file.Extension) = ".bmp" Then
+                ' As in openAllFolders, the bar changes on the UI thread.
+                If InvokeRequired Then Invoke(New MethodInvoker(Sub() prgbarMain.Maximum += 1)) Else prgbarMain.Maximum += 1
+            End If
         Next file
     End Function
 
@@ -266,9 +269,10 @@ Partial Public Class frmMain
 
         'List files in current folder
         For Each file In dirDirectory.GetFiles()
-            AddItemToList(file.FullName)
+            ' The row and the step go on the UI thread, so ESC aborts T4 outside the controls' code.
+            If InvokeRequired Then Invoke(New Action(Of String)(AddressOf AddItemToList), file.FullName) Else AddItemToList(file.FullName)
             iCurrentFile += 1
-            prgbarMain.PerformStep()
+            If InvokeRequired Then Invoke(New MethodInvoker(AddressOf prgbarMain.PerformStep)) Else prgbarMain.PerformStep()
         Next file
 
         ' The returned count covers only files directly in this folder. Counts from the recursive

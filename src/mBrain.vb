@@ -23,6 +23,10 @@ Friend Module mBrain
             StartNormal()
         ElseIf LCase(CmdArgs(0)) = "mini" Then
             StartMini()
+        Else
+            ' frmMain is already made, so its tray icon goes first; under Mono its finalizer
+            ' otherwise fails the exit.
+            OBJfrmMain.icontfMain.Visible = False
         End If
     End Sub
 
