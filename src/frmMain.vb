@@ -75,8 +75,17 @@ Partial Public Class frmMain
             icontfMain.Visible = False
             End
         End If
-
+        MyBase.OnHandleCreated(e)
     End Sub
+
+    ''' <summary>
+    ''' Del and Ctrl+X edit the text box or combo box that has focus; elsewhere they are the Remove
+    ''' and Exit shortcuts of the main menu.
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If (TypeOf ActiveControl Is TextBox Or TypeOf ActiveControl Is ComboBox) And (keyData = Keys.Delete Or keyData = (Keys.Control Or Keys.X)) Then Return False
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
 #End Region
 #End Region
 

@@ -54,10 +54,10 @@ Friend Module mBrain
     Private Sub StartMini()
         ' Show splash screen
         With OBJfrmMain
+            .panelSplash.Visible = True
             ' Try load configurations
 
             If IO.File.Exists(Application.StartupPath & "\Config.axi") Then
-                .panelSplash.Visible = True
                 .LoadConfigFromFile(Application.StartupPath & "\Config.axi")
                 ' Try load wallpaper list
                 If .lblListFileName.Text <> "New List" And IO.File.Exists(.lblListFileName.Text) = True Then
@@ -75,7 +75,7 @@ Friend Module mBrain
             .Height = .panelSplash.Height + 24
             .panelSplash.Left = 0
             .panelSplash.Top = 0
-            ' Every main menu item is disabled while running mini.
+            ' Every main menu item is disabled while the splash shows; CloseSplashWindow enables them.
             For Each itm As MenuItem In .mnuMain.MenuItems
                 itm.Enabled = False
             Next

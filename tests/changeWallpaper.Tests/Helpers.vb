@@ -89,6 +89,29 @@ Friend Module Helpers
         WaitForThread("T1")
     End Sub
 
+    ''' <summary>
+    ''' Answers the next modal box as a user does: its text box gets sText, then its button
+    ''' sButton is clicked. Disposing the timer it returns drops an answer that was not needed.
+    ''' </summary>
+    Friend Function Answer(ByVal sButton As String, Optional ByVal sText As String = Nothing) As Timer
+        Dim tmrAnswer As New Timer With {.Interval = 100}
+        AddHandler tmrAnswer.Tick,
+            Sub()
+                For Each frmBox As Form In Application.OpenForms
+                    If frmBox.Modal Then
+                        tmrAnswer.Dispose()
+                        For Each ctl As Control In frmBox.Controls
+                            If TypeOf ctl Is TextBox And sText IsNot Nothing Then ctl.Text = sText
+                        Next
+                        frmBox.Controls.OfType(Of Button).First(Function(btn) btn.Text.Replace("&", "") = sButton).PerformClick()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        tmrAnswer.Start()
+        Return tmrAnswer
+    End Function
+
     Friend Sub SelectOnly(ByVal iIndex As Integer)
         OBJfrmMain.lstFiles.SelectedItems.Clear()
         OBJfrmMain.lstFiles.Items(iIndex).Focused = True

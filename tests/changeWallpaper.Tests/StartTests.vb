@@ -36,6 +36,16 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub MadeWindowReachesTheHandleCreatedHandlers()
+        Dim bRaised As Boolean = False
+        Dim handler As EventHandler = Sub() bRaised = True
+        AddHandler OBJfrmMain.HandleCreated, handler
+        Run("OnHandleCreated", EventArgs.Empty)
+        RemoveHandler OBJfrmMain.HandleCreated, handler
+        Assert.True(bRaised)
+    End Sub
+
+    <Fact>
     Public Sub MiniStartSwitchesAtOnceWhenWindowsStartSwitchIsOn()
         NewList("mini.jpg")
         Dim sDir As String = CopyProgram()
@@ -68,6 +78,7 @@ Public Class StartTests
             Assert.True(OBJfrmMain.icontfMain.Visible)
             Assert.False(OBJfrmMain.ShowInTaskbar)
             Assert.True(OBJfrmMain.tmrSwitchWallpaper.Enabled)
+            Assert.True(OBJfrmMain.mnuMain.MenuItems.Cast(Of MenuItem).All(Function(itm) itm.Enabled))
         Finally
             bRunningMini = False
             OBJfrmMain.ShowInTaskbar = True

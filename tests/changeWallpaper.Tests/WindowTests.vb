@@ -73,6 +73,16 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub DelInTheTimerBoxIsNotTheRemoveShortcut()
+        NewList("a.jpg")
+        SelectOnly(0)
+        OBJfrmMain.ActiveControl = OBJfrmMain.txtTimeBetweenSwitchs
+        Using Answer("No")
+            Assert.False(Run("ProcessCmdKey", New Message(), Keys.Delete))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ToolbarSwitchesBetweenTheTwoPanels()
         OBJfrmMain.tlbbtnSettings.Pushed = True
         Run("tlbMain_ButtonClick", OBJfrmMain.tlbMain, New ToolBarButtonClickEventArgs(OBJfrmMain.tlbbtnSettings))
