@@ -24,13 +24,13 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub LoadConfigFromFile(ByVal sFilename As String)
 
-
+        Dim sr As StreamReader = Nothing
         Try
 
             ' This local only chooses how the next line is parsed. The field of the same name is
             ' not touched.
             Dim bSwitchByTimeSwitched As Boolean
-            Dim sr As New StreamReader(sFilename)
+            sr = New StreamReader(sFilename)
 
             radbtnRandomSwitch.Checked = CBool(sr.ReadLine)
             ' Clearing the random option does not check the normal one, so it is checked here
@@ -75,6 +75,8 @@ Partial Public Class frmMain
             Me.WindowState = CType(sr.ReadLine(), FormWindowState)
             sr.Close()
         Catch ex As Exception
+            ' The file is closed here too, or saving the settings to it would fail.
+            If Not sr Is Nothing Then sr.Close()
             lstSystemLog.Items.Add(Now.ToLongTimeString & " - " & "Error while loading configuration file - " & ex.Message & ", Default setting selected.")
             OBJfrmMain.setDefautlSettings()
         End Try
@@ -312,7 +314,7 @@ Partial Public Class frmMain
             ' A thumbnail is added only in LargeIcon view. Its ImageIndex is the last image list
             ' slot, which keeps items and images aligned.
             If lstFiles.View = View.LargeIcon Then
-                imglstThumbnails.Images.Add(Image.FromFile(sItemFilename))
+                AddThumbnail(sItemFilename)
                 nNewItem.ImageIndex = imglstThumbnails.Images.Count - 1
 
                 lstFiles.Items.Add(nNewItem)
@@ -501,7 +503,7 @@ Partial Public Class frmMain
 
             lstFiles.ArrangeIcons()
             For Each nItem In lstFiles.Items
-                imglstThumbnails.Images.Add(Image.FromFile(nItem.SubItems.Item(1).Text & nItem.Text))
+                AddThumbnail(nItem.SubItems.Item(1).Text & nItem.Text)
 
                 nItem.ImageIndex = iIndex
                 iIndex = iIndex + 1
@@ -526,13 +528,23 @@ Partial Public Class frmMain
         End Try
 
     End Sub
+    ''' <summary>
+    ''' The image list keeps its own copy, so the loaded picture is released at once.
+    ''' </summary>
+    Private Sub AddThumbnail(ByVal sFilename As String)
+        Using imgThumbnail As Image = Image.FromFile(sFilename)
+            imglstThumbnails.Images.Add(imgThumbnail)
+        End Using
+    End Sub
     Private Function ImageFileResolution(ByVal sFilename As String) As String
 
         If File.Exists(sFilename) = False Then
             ' A missing file returns this text instead of a size.
             Return "Unknowen"
         End If
-        Return CStr(Image.FromFile(sFilename).Width) & "x" & CStr(Image.FromFile(sFilename).Height)
+        Using imgPicture As Image = Image.FromFile(sFilename)
+            Return CStr(imgPicture.Width) & "x" & CStr(imgPicture.Height)
+        End Using
     End Function
 
 End Class

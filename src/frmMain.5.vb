@@ -33,10 +33,11 @@ Partial Public Class frmMain
                     ' with one already.
                     sTempFullFileName = iLVItem.SubItems(1).Text & iLVItem.Text
 
-                    iLVItem.SubItems(4).Text = ImageFileResolution(sTempFullFileName)
+                    ' The resolution and the row's removal go on the UI thread, which may be
+                    ' removing or painting rows; before the window is made, they go at once.
+                    Dim sResolution As String = ImageFileResolution(sTempFullFileName)
+                    If lstFiles.InvokeRequired Then lstFiles.Invoke(New MethodInvoker(Sub() iLVItem.SubItems(4).Text = sResolution)) Else iLVItem.SubItems(4).Text = sResolution
                     If System.IO.File.Exists(sTempFullFileName) = False Then
-                        ' The row goes on the UI thread, which may be painting the list; before the
-                        ' window is made, nothing paints it and the row goes at once.
                         If lstFiles.InvokeRequired Then lstFiles.Invoke(New MethodInvoker(AddressOf iLVItem.Remove)) Else iLVItem.Remove()
                         iDeletedFilesCount += 1
                     End If
@@ -96,7 +97,7 @@ Partial Public Class frmMain
             If Trim$(sNewFileName) = "" Then Exit Sub
             ' Only the last three characters are compared, in any case. Names ending in jpg or bmp
             ' go through without a prompt.
-            If (LCase(sNewFileName.Substring(Len(sNewFileName) - 3, 3)) = "jpg" Or LCase(sNewFileName.Substring(Len(sNewFileName) - 3, 3)) = "bmp") = False Then
+            If (LCase(Strings.Right(sNewFileName, 3)) = "jpg" Or LCase(Strings.Right(sNewFileName, 3)) = "bmp") = False Then
                 If MsgBox("Current extention is not a wallpaper extention, Are you sure you want to rename file ?", MsgBoxStyle.YesNo, "Not wallpaper extention warning") = MsgBoxResult.No Then Exit Sub
             End If
             ' If all data was entered properly
@@ -104,18 +105,19 @@ Partial Public Class frmMain
             ' Rename file and update image list
             If imglstThumbnails.Images.Count > 0 Then
                 ' Rename also image list of file
-                iTempItemIndex = lstFiles.FocusedItem.Index
-                ' This assumes thumbnail positions line up with row positions. The new thumbnail
-                ' is added at the end and the row is pointed at it below.
-                imglstThumbnails.Images.Remove(imglstThumbnails.Images(iTempItemIndex))
+                iTempItemIndex = lstFiles.FocusedItem.ImageIndex
+                ' The row's thumbnail goes, and the later ones move down with their rows. The new
+                ' thumbnail is added at the end and the row is pointed at it below.
+                RemoveThumbnail(iTempItemIndex)
                 ' The rename is a copy followed by a delete. If the copy throws, for example
                 ' because the target exists, the original file stays. The delete depends on the
                 ' preview image having been disposed above, because Image.FromFile keeps its file
                 ' open.
                 System.IO.File.Copy(lstFiles.FocusedItem.SubItems(1).Text & lstFiles.FocusedItem.Text, lstFiles.FocusedItem.SubItems(1).Text & "\" & sNewFileName)
                 System.IO.File.Delete(lstFiles.FocusedItem.SubItems(1).Text & lstFiles.FocusedItem.Text)
-                ' Loading from the new name means the thumbnail matches the renamed file.
-                imglstThumbnails.Images.Add(Image.FromFile(lstFiles.FocusedItem.SubItems(1).Text & "\" & sNewFileName))
+                ' Loading from the new name means the thumbnail matches the renamed file. The folder
+                ' ends with its separator; GDI+ takes no other.
+                AddThumbnail(lstFiles.FocusedItem.SubItems(1).Text & sNewFileName)
                 lstFiles.FocusedItem.ImageIndex = imglstThumbnails.Images.Count - 1
             Else
                 ' Rename only filelist
@@ -299,8 +301,14 @@ Partial Public Class frmMain
             ' The maximum goes to zero before counting, because CountAllFolders only adds to it.
             prgbarMain.Value = 0
             prgbarMain.Maximum = 0
-            CountAllFolders(ofrmFolder.SelectedPath)
-            openAllFolders(ofrmFolder.SelectedPath)
+            Try
+                CountAllFolders(ofrmFolder.SelectedPath)
+                openAllFolders(ofrmFolder.SelectedPath)
+            Catch ex As UnauthorizedAccessException
+                ' A folder that can't be read stops the add here; on T4 it would end the program.
+                lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Uable to add folder to list - " & ex.Message)
+                Exit Sub
+            End Try
         Else
             ' Aborting the current thread throws at once. This ends T4 when the dialog is
             ' cancelled or the path is missing.
@@ -356,7 +364,7 @@ Partial Public Class frmMain
                 End If
             Next
             ' Remove from image list and list view
-            If mnuitmListViewThumbnails.Checked Then lviItem.ImageList.Images.Remove(lviItem.ImageList.Images(lviItem.ImageIndex))
+            If mnuitmListViewThumbnails.Checked Then RemoveThumbnail(lviItem.ImageIndex)
             lviItem.Remove()
         Next lviItem
         If lstFiles.Items.Count > 0 Then
@@ -380,6 +388,16 @@ Partial Public Class frmMain
             mnusp3.Visible = False
         End If
         panWallpapersCount.Text = lstFiles.Items.Count
+    End Sub
+
+    ''' <summary>
+    ''' Removes one thumbnail; the rows after it point one image lower, so each keeps its own.
+    ''' </summary>
+    Private Sub RemoveThumbnail(ByVal iImageIndex As Integer)
+        imglstThumbnails.Images.RemoveAt(iImageIndex)
+        For Each lviItem As ListViewItem In lstFiles.Items
+            If lviItem.ImageIndex > iImageIndex Then lviItem.ImageIndex -= 1
+        Next lviItem
     End Sub
 
     Private Sub btnNewList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNewList.Click, mnuNewList.Click
@@ -476,6 +494,8 @@ Partial Public Class frmMain
                 OBJfrmLargePreview.sFilename = itmItem.Text
                 OBJfrmLargePreview.sFilepath = itmItem.SubItems(1).Text
 
+                ' The picture shown before is released.
+                If Not OBJfrmLargePreview.picPicture.Image Is Nothing Then OBJfrmLargePreview.picPicture.Image.Dispose()
                 OBJfrmLargePreview.picPicture.Image = iamgeTemp
                 ' The description is the name followed by columns 2, 3 and 4, joined by " - ".
                 OBJfrmLargePreview.lblFileDescription.Text = itmItem.Text & " - " & itmItem.SubItems(2).Text & " - " & itmItem.SubItems(3).Text & " - " & itmItem.SubItems(4).Text
@@ -484,8 +504,9 @@ Partial Public Class frmMain
                 OBJfrmLargePreview.BringToFront()
             Else
                 ' When the file is missing, an open preview form is disposed and only a log line
-                ' is written.
+                ' is written; the next preview makes a new form.
                 If OBJfrmLargePreview Is Nothing = False Then OBJfrmLargePreview.Dispose()
+                OBJfrmLargePreview = Nothing
                 lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Connot open large wallpaper preview - File " & itmItem.SubItems(1).Text & itmItem.Text & "not found")
             End If
         Catch ex As Exception
@@ -522,7 +543,10 @@ Partial Public Class frmMain
 
             ' Image.FromFile keeps the file open until the image is disposed. That is why rename
             ' disposes this image before deleting the file.
+            Dim imgOld As Image = picPreview.Image
             picPreview.Image = System.Drawing.Image.FromFile(sImagePath & sImageFile)
+            ' The picture shown before is released, unless it is the logo.
+            If Not imgOld Is Nothing And Not imgOld Is picLogo.Image Then imgOld.Dispose()
             lblFileName.Text = iFileObj.Name
             ' Size uses integer division by 1000, not 1024. For example, 1,536,000 bytes shows as
             ' 1536 Kb.

@@ -1,7 +1,7 @@
 Public Class ListTests
     <Fact>
     Public Sub AddedFileIsListedAndPreviewed()
-        NewList("added.jpg")
+        NewList("added.jpg", "other.jpg")
         Assert.Equal(New String() {"added.jpg", Folder, Row(0)(2), "No", "40x30", "Default"}, Row(0))
         Assert.EndsWith("Kb", Row(0)(2))
         Assert.Equal("added.jpg", OBJfrmMain.mnuWallpapers.MenuItems(0).Text)
@@ -11,6 +11,11 @@ Public Class ListTests
         Assert.Equal(New IO.FileInfo(Folder & "added.jpg").Length \ 1000 & " Kb", OBJfrmMain.lblFileSize.Text)
         Assert.Equal(40, OBJfrmMain.picPreview.Image.Width)
         Assert.Equal("No", OBJfrmMain.lblImageUsed.Text)
+
+        ' The picture shown before is released when another row is previewed.
+        Dim imgShown As Image = OBJfrmMain.picPreview.Image
+        SelectOnly(1)
+        Assert.Throws(Of ArgumentException)(Function() imgShown.Width)
     End Sub
 
     <Fact>
@@ -85,6 +90,28 @@ Public Class ListTests
         Assert.Equal(View.Details, OBJfrmMain.lstFiles.View)
         Assert.True(OBJfrmMain.mnuitmListViewDetails.Checked And OBJfrmMain.conmnuitmDetails.Checked)
         Assert.False(OBJfrmMain.mnuitmListViewThumbnails.Checked Or OBJfrmMain.conmnuitmThumb.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveAndRenameInThumbnailsKeepEachRowsPicture()
+        NewList("a.jpg", "b.jpg", "c.jpg")
+        OBJfrmMain.mnuitmListViewThumbnails.PerformClick()
+        WaitForThread("T2")
+        SelectOnly(1)
+        Answer("Yes")
+        Run("btnRemoveItemFromList_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(2, OBJfrmMain.imglstThumbnails.Images.Count)
+        Assert.Equal(1, OBJfrmMain.lstFiles.Items(1).ImageIndex)
+
+        SelectOnly(0)
+        Answer("OK", "d.jpg")
+        Run("conmnuitmRenameFile_Click", Nothing, EventArgs.Empty)
+        Assert.True(IO.File.Exists(Folder & "d.jpg"))
+        ' The renamed row points at its new thumbnail, at the end; c.jpg keeps its own.
+        Assert.Equal(New String() {"d.jpg", "c.jpg"}, {Row(0)(0), Row(1)(0)})
+        Assert.Equal(New Integer() {1, 0}, {OBJfrmMain.lstFiles.Items(0).ImageIndex, OBJfrmMain.lstFiles.Items(1).ImageIndex})
+        Assert.Equal(2, OBJfrmMain.imglstThumbnails.Images.Count)
+        OBJfrmMain.conmnuitmDetails.PerformClick()
     End Sub
 
     <Fact>

@@ -57,5 +57,14 @@ Public Class WallpaperTests
         Assert.Equal("2", DesktopKey("WallpaperStyle"))
         preview.Close()
         Assert.Null(OBJfrmMain.OBJfrmLargePreview)
+
+        ' A missing file closes the preview; the next row opens a new one.
+        OBJfrmMain.ShowLargePreview(OBJfrmMain.lstFiles.Items(0))
+        IO.File.Delete(Folder & "b.jpg")
+        OBJfrmMain.ShowLargePreview(OBJfrmMain.lstFiles.Items(1))
+        OBJfrmMain.ShowLargePreview(OBJfrmMain.lstFiles.Items(2))
+        Assert.False(OBJfrmMain.OBJfrmLargePreview.IsDisposed)
+        Assert.True(OBJfrmMain.OBJfrmLargePreview.Visible)
+        OBJfrmMain.OBJfrmLargePreview.Close()
     End Sub
 End Class
