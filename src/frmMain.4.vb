@@ -193,6 +193,7 @@ Partial Public Class frmMain
         If lstFiles.Items.Count <= 0 Then
             tlbbtnAutoswitch.Pushed = False
             tlbbtnAutoswitch.Enabled = False
+            StopAutoSwitch()
             MsgBox("Empty Wallpapers List, Uable to start Auto Switch.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Empty Wallpapers list")
             Exit Sub
         End If

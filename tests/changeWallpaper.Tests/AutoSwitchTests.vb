@@ -44,6 +44,20 @@ Public Class AutoSwitchTests
     End Sub
 
     <Fact>
+    Public Sub ListEmptiedWhileRunningStopsAtTheNextSwitch()
+        NewList("a.jpg")
+        Start(False, True)
+        SelectOnly(0)
+        Answer("Yes")
+        Run("btnRemoveItemFromList_Click", Nothing, EventArgs.Empty)
+        Answer("OK")
+        Tick(0)
+        Assert.False(OBJfrmMain.tmrSwitchWallpaper.Enabled)
+        Assert.True(OBJfrmMain.txtTimeBetweenSwitchs.Enabled)
+        Assert.Equal("", OBJfrmMain.panNextSwitch.Text)
+    End Sub
+
+    <Fact>
     Public Sub RandomOrderWithRepeatUsesEveryRowThenStartsAgain()
         NewList("a.jpg", "b.jpg", "c.jpg")
         Start(True, True)
