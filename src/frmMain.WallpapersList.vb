@@ -3,9 +3,6 @@ Imports System.IO
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-#End Region
-
     ''' <summary>
     ''' Runs on the T1 thread. It fills the resolution column only for rows that still read
     ''' "Unknown", and it drops rows whose file no longer exists.
