@@ -27,9 +27,7 @@ Partial Public Class frmMain
         Dim sr As StreamReader = Nothing
         Try
 
-            ' This local only chooses how the next line is parsed. The field of the same name is
-            ' not touched.
-            Dim bSwitchByTimeSwitched As Boolean
+            Dim bSwitchByTimer As Boolean
             sr = New StreamReader(sFilename)
 
             radbtnRandomSwitch.Checked = CBool(sr.ReadLine)
@@ -43,8 +41,8 @@ Partial Public Class frmMain
             trkbarThumbSize.Value = CInt(sr.ReadLine())
             lblThumbSize.Text = CStr(trkbarThumbSize.Value)
 
-            bSwitchByTimeSwitched = CBool(sr.ReadLine)
-            If bSwitchByTimeSwitched = True Then
+            bSwitchByTimer = CBool(sr.ReadLine)
+            If bSwitchByTimer = True Then
                 rdbtnSwitchByTimer.Checked = True
                 txtTimeBetweenSwitchs.Text = sr.ReadLine
             Else
@@ -165,23 +163,22 @@ Partial Public Class frmMain
 
     End Sub
     ''' <summary>
-    ''' sMS holds the seconds part, sSec the minutes part and sMins the hours part. Example: 3725
-    ''' gives "01:02:05".
+    ''' Formats a count of seconds as hours, minutes and seconds. Example: 3725 gives "01:02:05".
     ''' </summary>
     Private Function UpdateTimeLeft(ByVal iCurrentTimer As Integer) As String
-        Dim sMS As String
-        Dim sSec As String
+        Dim sSeconds As String
         Dim sMins As String
-        sMS = iCurrentTimer Mod 60
-        sSec = Math.Floor(iCurrentTimer / 60) Mod 60
-        sMins = Math.Floor(iCurrentTimer / 3600)
-        If sMS < 10 Then sMS = "0" & sMS
-        If sSec < 10 Then sSec = "0" & sSec
-        If sSec = 60 Then sSec = "00"
-        If sMins < 0 Then sMins = sMins + 24
+        Dim sHours As String
+        sSeconds = iCurrentTimer Mod 60
+        sMins = Math.Floor(iCurrentTimer / 60) Mod 60
+        sHours = Math.Floor(iCurrentTimer / 3600)
+        If sSeconds < 10 Then sSeconds = "0" & sSeconds
         If sMins < 10 Then sMins = "0" & sMins
+        If sMins = 60 Then sMins = "00"
+        If sHours < 0 Then sHours = sHours + 24
+        If sHours < 10 Then sHours = "0" & sHours
 
-        Return sMins & ":" & sSec & ":" & sMS
+        Return sHours & ":" & sMins & ":" & sSeconds
 
 
     End Function

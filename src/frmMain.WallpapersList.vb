@@ -464,10 +464,10 @@ Partial Public Class frmMain
     Public Sub ShowLargePreview(ByVal itmItem As ListViewItem)
         Try
             If System.IO.File.Exists(itmItem.SubItems(1).Text + itmItem.Text) Then
-                Dim iamgeTemp As Image
+                Dim imgPreview As Image
                 ' The index of the shown wallpaper is remembered on the form.
                 iLargePreviewIndex = itmItem.Index
-                iamgeTemp = Image.FromFile(itmItem.SubItems(1).Text + itmItem.Text)
+                imgPreview = Image.FromFile(itmItem.SubItems(1).Text + itmItem.Text)
                 If OBJfrmLargePreview Is Nothing Then
                     OBJfrmLargePreview = New frmLargePreview
                     OBJfrmLargePreview.Text = Me.Text & " - Wallpaper Preview"
@@ -478,13 +478,13 @@ Partial Public Class frmMain
                 ' An image larger than the working area minus 92 pixels of height or 112 of width
                 ' is shown at 1/2.2 scale. Example: 3840x2160 on a 1920x1040 area gives a form of
                 ' 1745x982.
-                If iamgeTemp.Height > Screen.PrimaryScreen.WorkingArea.Height - 92 Or iamgeTemp.Width > Screen.PrimaryScreen.WorkingArea.Width - 112 Then
-                    OBJfrmLargePreview.Width = iamgeTemp.Width / 2.2
-                    OBJfrmLargePreview.Height = iamgeTemp.Height / 2.2
+                If imgPreview.Height > Screen.PrimaryScreen.WorkingArea.Height - 92 Or imgPreview.Width > Screen.PrimaryScreen.WorkingArea.Width - 112 Then
+                    OBJfrmLargePreview.Width = imgPreview.Width / 2.2
+                    OBJfrmLargePreview.Height = imgPreview.Height / 2.2
                 Else
                     ' Otherwise the form takes the image's own size.
-                    OBJfrmLargePreview.Width = iamgeTemp.Width
-                    OBJfrmLargePreview.Height = iamgeTemp.Height
+                    OBJfrmLargePreview.Width = imgPreview.Width
+                    OBJfrmLargePreview.Height = imgPreview.Height
                 End If
 
 
@@ -493,7 +493,7 @@ Partial Public Class frmMain
 
                 ' The picture shown before is released.
                 If Not OBJfrmLargePreview.picPicture.Image Is Nothing Then OBJfrmLargePreview.picPicture.Image.Dispose()
-                OBJfrmLargePreview.picPicture.Image = iamgeTemp
+                OBJfrmLargePreview.picPicture.Image = imgPreview
                 ' The description is the name followed by columns 2, 3 and 4, joined by " - ".
                 OBJfrmLargePreview.lblFileDescription.Text = itmItem.Text & " - " & itmItem.SubItems(2).Text & " - " & itmItem.SubItems(3).Text & " - " & itmItem.SubItems(4).Text
                 lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Showing " & itmItem.Text & " in large preview")
