@@ -87,7 +87,7 @@ Partial Public Class frmMain
         rdbtnSwitchByTimer.Checked = True
         rdbtnSwitchByHour.Checked = False
         radbtnNormalSwitch.Checked = True
-        txtTimeBetweenSwitchs.Text = CStr(60)
+        txtTimeBetweenSwitchs.Text = "60"
         Me.Width = 640
         Me.Height = 468
         lblListFileName.Text = "New List"
@@ -289,7 +289,7 @@ Partial Public Class frmMain
         ' The check is case-insensitive and has no dot, so only names ending in jpg or bmp are
         ' added.
         If LCase(sItemFilename).EndsWith("jpg") = True Or LCase(sItemFilename).EndsWith("bmp") = True Then
-            Dim nNewItem As Object = New ListViewItem
+            Dim nNewItem As New ListViewItem
             Dim fso As Object
             Dim fil1 As Object
 
@@ -460,9 +460,9 @@ Partial Public Class frmMain
             sTempFilePath = Application.StartupPath & "\WallPapers\Wallpaper.bmp"
             picPreview.Image.Save(sTempFilePath, Imaging.ImageFormat.Bmp)
 
-            ' Flag 1 (SPIF_UPDATEINIFILE) saves the change to the user profile. The registry style
+            ' SPIF_UPDATEINIFILE saves the change to the user profile. The registry style
             ' values are written above so this call applies them.
-            SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, sTempFilePath, 1)
+            SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, sTempFilePath, SPIF_UPDATEINIFILE)
             ' This drops the folder and the last four characters. For example, "sunset.jpg" gives
             ' "sunset".
             panCurrentWallpaper.Text = Mid(sFilename, InStrRev(sFilename, "\") + 1, Len(sFilename) - InStrRev(sFilename, "\") - 4)

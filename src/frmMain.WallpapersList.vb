@@ -83,10 +83,6 @@ Partial Public Class frmMain
         ' Open replace file dialog
         Dim sNewFileName As String
         Dim iTempItemIndex As Integer
-        Dim iOldBackgroundThread As Boolean
-        If Not T2 Is Nothing Then
-            If T2.IsAlive Then iOldBackgroundThread = True
-        End If
         Try
             ' Open input box to get the new file name
             sNewFileName = InputBox("Enter new file name:", "Rename file", lstFiles.SelectedItems.Item(0).Text)
@@ -256,13 +252,13 @@ Partial Public Class frmMain
         Dim dirDirectory As New System.IO.DirectoryInfo(sRootFolder)
         Dim folder As System.IO.DirectoryInfo
         Dim file As System.IO.FileInfo
-        Dim iCurrentFile As Object = 0
+        Dim iCurrentFile As Integer = 0
 
         'See if folder has any folders in it
         For Each folder In dirDirectory.GetDirectories()
 
             'If folders are found call the function again to list it's contents
-            openAllFolders((folder.FullName))
+            openAllFolders(folder.FullName)
 
         Next folder
 
