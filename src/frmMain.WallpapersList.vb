@@ -33,9 +33,9 @@ Partial Public Class frmMain
                     ' The resolution and the row's removal go on the UI thread, which may be
                     ' removing or painting rows; before the window is made, they go at once.
                     Dim sResolution As String = ImageFileResolution(sTempFullFileName)
-                    If lstFiles.InvokeRequired Then lstFiles.Invoke(New MethodInvoker(Sub() iLVItem.SubItems(4).Text = sResolution)) Else iLVItem.SubItems(4).Text = sResolution
+                    RunOnUIThread(Sub() iLVItem.SubItems(4).Text = sResolution)
                     If System.IO.File.Exists(sTempFullFileName) = False Then
-                        If lstFiles.InvokeRequired Then lstFiles.Invoke(New MethodInvoker(AddressOf iLVItem.Remove)) Else iLVItem.Remove()
+                        RunOnUIThread(AddressOf iLVItem.Remove)
                         iDeletedFilesCount += 1
                     End If
                 End If
@@ -60,6 +60,14 @@ Partial Public Class frmMain
             ' If aborted, don't show error message
             If ex.Message <> "Thread was being aborted." Then lstSystemLog.Items.Add(Now.ToLongTimeString() & " - Error Reading wallpapers resolutions - " & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs the change on the UI thread from a worker thread, and at once on the UI thread or
+    ''' before the window is made.
+    ''' </summary>
+    Private Sub RunOnUIThread(ByVal mthChange As MethodInvoker)
+        If InvokeRequired Then Invoke(mthChange) Else mthChange()
     End Sub
 
     Private Sub SetMainWindowState(ByVal iNewWindowState As Object)
@@ -238,7 +246,7 @@ Partial Public Class frmMain
         For Each file In dirDirectory.GetFiles()
             If LCase(file.Extension) = ".jpg" Or LCase(file.Extension) = ".bmp" Then
                 ' As in openAllFolders, the bar changes on the UI thread.
-                If InvokeRequired Then Invoke(New MethodInvoker(Sub() prgbarMain.Maximum += 1)) Else prgbarMain.Maximum += 1
+                RunOnUIThread(Sub() prgbarMain.Maximum += 1)
             End If
         Next file
     End Function
@@ -265,9 +273,9 @@ Partial Public Class frmMain
         'List files in current folder
         For Each file In dirDirectory.GetFiles()
             ' The row and the step go on the UI thread, so ESC aborts T4 outside the controls' code.
-            If InvokeRequired Then Invoke(New Action(Of String)(AddressOf AddItemToList), file.FullName) Else AddItemToList(file.FullName)
+            RunOnUIThread(Sub() AddItemToList(file.FullName))
             iCurrentFile += 1
-            If InvokeRequired Then Invoke(New MethodInvoker(AddressOf prgbarMain.PerformStep)) Else prgbarMain.PerformStep()
+            RunOnUIThread(AddressOf prgbarMain.PerformStep)
         Next file
 
         ' The returned count covers only files directly in this folder. Counts from the recursive
